@@ -202,7 +202,7 @@ Public Class Narabikae
         For i = 1 To Masu
             FName = ListBox2.SelectedItem & CStr(i) & ".bmp"
             Try
-                ImageList.Images.Add(New Bitmap(NaraCreDir & "\" & FName))
+                ImageList.Images.Add(New Bitmap(Path.Combine(NaraCreDir, FName)))
                 SGPB(i).Image = ImageList.Images(i)
                 ' The box text carries the slot number that PictureBox_Click reads back.
                 SGPB(i).Text = CStr(i)
