@@ -1,9 +1,3 @@
-Imports System.Drawing
-Imports System.IO
-Imports System.Reflection
-Imports System.Windows.Forms
-Imports Xunit
-
 ''' <summary>
 ''' Drives the form as Sub Main creates it, through its buttons, menu item, picture boxes and
 ''' timer, and reads what it shows or holds. Slot s is SGPB(s), and SGNo(s) is the tile in it.
@@ -101,7 +95,7 @@ Public Class NarabikaeTests
         Game.ButtonKaishi.PerformClick()
 
         Assert.Equal("Kake10.bmp の読込みに失敗しました", Shown)
-        Assert.True(Same(Held("BaImg"), Slot(10).Image))
+        Assert.True(Same(Held("BaImg").GetValue(Game), Slot(10).Image))
         Assert.True(Game.ButtonKaishi.Enabled And Game.RadioButton5x5.Enabled)
         Assert.False(Game.Timer.Enabled Or Game.ButtonHinto.Enabled)
     End Sub
@@ -179,11 +173,11 @@ Public Class NarabikaeTests
     Public Sub Tick_ShowsElapsedTimeAndHints()
         Tick()
         Assert.Equal("経過 →  00:00:01   ヒント →  0", Game.Label1.Text)
-        SetHeld("SGTCt", 3724)
-        SetHeld("SGHintCt", 2)
+        Held("SGTCt").SetValue(Game, 3724)
+        Held("SGHintCt").SetValue(Game, 2)
         Tick()
         Assert.Equal("経過 →  01:02:05   ヒント →  2", Game.Label1.Text)
-        SetHeld("SGTCt", 359999)
+        Held("SGTCt").SetValue(Game, 359999)
         Tick()
         Assert.Equal("経過 →  100:00:00   ヒント →  2", Game.Label1.Text)
     End Sub
@@ -283,20 +277,16 @@ Public Class NarabikaeTests
         Next
     End Sub
 
-    Private Function Held(name As String) As Object
-        Return GetType(Narabikae).GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Game)
+    Private Shared Function Held(name As String) As FieldInfo
+        Return GetType(Narabikae).GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance)
     End Function
 
-    Private Sub SetHeld(name As String, value As Object)
-        GetType(Narabikae).GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(Game, value)
-    End Sub
-
     Private Function Board() As Integer()
-        Return CType(Held("SGNo"), Integer())
+        Return CType(Held("SGNo").GetValue(Game), Integer())
     End Function
 
     Private Function Slot(s As Integer) As PictureBox
-        Return CType(Held("SGPB"), PictureBox())(s)
+        Return CType(Held("SGPB").GetValue(Game), PictureBox())(s)
     End Function
 
     Private Sub Click(s As Integer)
