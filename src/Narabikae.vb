@@ -237,6 +237,8 @@ Public Class Narabikae
     Private Sub ButtonKaishi_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonKaishi.Click
         Dim i As Integer
         Dim j As Integer
+        Dim k As Integer
+        Dim n As Integer
 
         ' The board size must be set before FileRead, which loads Masu tiles into SGPB.
         RadioButton543x543()
@@ -287,6 +289,23 @@ Hikizoe:
             i = i - 1
 Tsugi:
         Next
+
+        ' A slide swaps the gap with a neighbour, which flips both the parity of the order and the
+        ' parity of the gap's distance from its home slot SGNo(0). The board can be solved only
+        ' when the two agree; if not, swapping two tiles other than the gap makes them agree.
+        n = CInt(Math.Sqrt(Masu))
+        For i = 1 To Masu
+            For j = i + 1 To Masu
+                If SGNo(i) > SGNo(j) Then k = k + 1
+            Next
+            If SGNo(i) = SGNo(0) Then k = k + Math.Abs((i - 1) \ n - (SGNo(0) - 1) \ n) + Math.Abs((i - 1) Mod n - (SGNo(0) - 1) Mod n)
+        Next
+        If k Mod 2 = 1 Then
+            i = IIf(SGNo(1) = SGNo(0) Or SGNo(2) = SGNo(0), Masu - 1, 1)
+            j = SGNo(i)
+            SGNo(i) = SGNo(i + 1)
+            SGNo(i + 1) = j
+        End If
 
         For i = 1 To Masu
             SGPB(i).Image = ImageList.Images(SGNo(i))
@@ -609,7 +628,8 @@ Tsugi:
     Private Sub PictureBox_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox1.Click, PictureBox10.Click, PictureBox11.Click, PictureBox12.Click, PictureBox13.Click, PictureBox14.Click, PictureBox15.Click, PictureBox16.Click, PictureBox17.Click, PictureBox18.Click, PictureBox19.Click, PictureBox2.Click, PictureBox20.Click, PictureBox21.Click, PictureBox22.Click, PictureBox23.Click, PictureBox24.Click, PictureBox25.Click, PictureBox3.Click, PictureBox4.Click, PictureBox5.Click, PictureBox6.Click, PictureBox7.Click, PictureBox8.Click, PictureBox9.Click
         Dim WToTag As Integer
 
-        ' Moves are blocked while the hint picture or the given-up picture is shown.
+        ' Moves are blocked while the hint picture or the given-up picture is shown, and once the
+        ' board is solved.
         If SGHintFg Then
             Exit Sub
         End If
@@ -655,7 +675,9 @@ Tsugi:
             If SGNo(i) <> i Then GoTo SochiCtnue
         Next
 
-        ' The timer stops here, so the appended text stays until the next start.
+        ' The timer stops here, so the appended text stays until the next start, and SGHintFg
+        ' blocks further clicks on the finished board until the next start resets it.
+        SGHintFg = True
         Label1.ForeColor = System.Drawing.Color.Red
         Label1.Text = Label1.Text & "  完成!!!"
         Panel1.BackColor = System.Drawing.Color.Red
@@ -731,11 +753,13 @@ SochiCtnue:
             TextBox1.Visible = False
             TextBox2.Visible = True
             Panel1.Visible = True
-            PictureBox21.Visible = True
-            PictureBox22.Visible = True
-            PictureBox23.Visible = True
-            PictureBox24.Visible = True
-            PictureBox25.Visible = True
+            ' The bottom row belongs to the board only on 5x5, or before the first start, when
+            ' the whole grid shows.
+            PictureBox21.Visible = Masu <> 9 And Masu <> 16
+            PictureBox22.Visible = Masu <> 9 And Masu <> 16
+            PictureBox23.Visible = Masu <> 9 And Masu <> 16
+            PictureBox24.Visible = Masu <> 9 And Masu <> 16
+            PictureBox25.Visible = Masu <> 9 And Masu <> 16
             MenuItem1.Text = "操作案内と著作権の表示"
         Else
             TextBox2.Visible = False

@@ -84,6 +84,21 @@ Public Class NarabikaeTests
         Assert.Equal(1, gaps)
         Assert.False(Game.ButtonKaishi.Enabled Or Game.RadioButton3x3.Enabled Or Game.RadioButton4x4.Enabled Or Game.RadioButton5x5.Enabled)
         Assert.True(Game.ButtonHinto.Enabled And Game.ButtonMaitta.Enabled And Game.Timer.Enabled)
+
+        ' A slide flips both the order's parity and the gap's distance from its home slot, so a
+        ' board can be solved only when the two agree. Twenty deals in a row must all be such.
+        For round = 1 To 20
+            Dim flips = 0
+            For s = 1 To masu
+                For t = s + 1 To masu
+                    If no(s) > no(t) Then flips += 1
+                Next
+                If no(s) = no(0) Then flips += Math.Abs((s - 1) \ n - (no(0) - 1) \ n) + Math.Abs((s - 1) Mod n - (no(0) - 1) Mod n)
+            Next
+            Assert.True(flips Mod 2 = 0, $"{n}x{n}: {String.Join(" ", no)}")
+            Game.ButtonMaitta.PerformClick()
+            Game.ButtonKaishi.PerformClick()
+        Next
     End Sub
 
     <Fact>
@@ -131,14 +146,15 @@ Public Class NarabikaeTests
         Dim masu = n * n
         For gap = 1 To masu
             For s = 1 To masu
-                no(0) = gap
+                ' Reversed, so that no move leaves a solved board, which would block the next click.
                 For i = 1 To masu
-                    no(i) = i
+                    no(i) = masu + 1 - i
                 Next
+                no(0) = no(gap)
                 Dim expected = CType(no.Clone(), Integer())
                 If Math.Abs((gap - 1) \ n - (s - 1) \ n) + Math.Abs((gap - 1) Mod n - (s - 1) Mod n) = 1 Then
-                    expected(gap) = s
-                    expected(s) = gap
+                    expected(gap) = no(s)
+                    expected(s) = no(gap)
                 End If
                 Click(s)
                 Assert.True(expected.SequenceEqual(no), $"{n}x{n}: gap {gap}, click {s}")
