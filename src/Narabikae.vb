@@ -90,7 +90,7 @@ Public Class Narabikae
 
 	End Sub
 
-    Private Sub RadioButton543x543()
+    Private Sub MasuSettei()
         ' Maps slots 1..Masu onto the top-left square of the 5x5 grid in reading order; on 3x3,
         ' for example, slot 4 is PictureBox6 at the start of the second row. The remaining boxes
         ' fill the higher slots so they can be hidden.
@@ -241,7 +241,7 @@ Public Class Narabikae
         Dim n As Integer
 
         ' The board size must be set before FileRead, which loads Masu tiles into SGPB.
-        RadioButton543x543()
+        MasuSettei()
 
         If Not FileRead() Then
             Exit Sub
