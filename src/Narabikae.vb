@@ -524,15 +524,14 @@ Tsugi:
     End Sub
 
     Private Sub Idou3x3(ByVal no As Integer)
-        Dim MaxSize As Integer = 3
         ' The same neighbour test as Idou5x5, with a row length of 3.
         Select Case no
             Case 1
                 Select Case SGNo(0)
                     Case SGNo(no + 1)
                         GNSwap(no, no + 1)
-                    Case SGNo(no + MaxSize)
-                        GNSwap(no, no + MaxSize)
+                    Case SGNo(no + 3)
+                        GNSwap(no, no + 3)
                     Case Else
                         Beep()
                 End Select
@@ -542,8 +541,8 @@ Tsugi:
                         GNSwap(no, no - 1)
                     Case SGNo(no + 1)
                         GNSwap(no, no + 1)
-                    Case SGNo(no + MaxSize)
-                        GNSwap(no, no + MaxSize)
+                    Case SGNo(no + 3)
+                        GNSwap(no, no + 3)
                     Case Else
                         Beep()
                 End Select
@@ -551,8 +550,8 @@ Tsugi:
                 Select Case SGNo(0)
                     Case SGNo(no - 1)
                         GNSwap(no, no - 1)
-                    Case SGNo(no + MaxSize)
-                        GNSwap(no, no + MaxSize)
+                    Case SGNo(no + 3)
+                        GNSwap(no, no + 3)
                     Case Else
                         Beep()
                 End Select
@@ -560,10 +559,10 @@ Tsugi:
                 Select Case SGNo(0)
                     Case SGNo(no + 1)
                         GNSwap(no, no + 1)
-                    Case SGNo(no - MaxSize)
-                        GNSwap(no, no - MaxSize)
-                    Case SGNo(no + MaxSize)
-                        GNSwap(no, no + MaxSize)
+                    Case SGNo(no - 3)
+                        GNSwap(no, no - 3)
+                    Case SGNo(no + 3)
+                        GNSwap(no, no + 3)
                     Case Else
                         Beep()
                 End Select
@@ -571,10 +570,10 @@ Tsugi:
                 Select Case SGNo(0)
                     Case SGNo(no - 1)
                         GNSwap(no, no - 1)
-                    Case SGNo(no - MaxSize)
-                        GNSwap(no, no - MaxSize)
-                    Case SGNo(no + MaxSize)
-                        GNSwap(no, no + MaxSize)
+                    Case SGNo(no - 3)
+                        GNSwap(no, no - 3)
+                    Case SGNo(no + 3)
+                        GNSwap(no, no + 3)
                     Case Else
                         Beep()
                 End Select
@@ -582,8 +581,8 @@ Tsugi:
                 Select Case SGNo(0)
                     Case SGNo(no + 1)
                         GNSwap(no, no + 1)
-                    Case SGNo(no - MaxSize)
-                        GNSwap(no, no - MaxSize)
+                    Case SGNo(no - 3)
+                        GNSwap(no, no - 3)
                     Case Else
                         Beep()
                 End Select
@@ -593,8 +592,8 @@ Tsugi:
                         GNSwap(no, no - 1)
                     Case SGNo(no + 1)
                         GNSwap(no, no + 1)
-                    Case SGNo(no - MaxSize)
-                        GNSwap(no, no - MaxSize)
+                    Case SGNo(no - 3)
+                        GNSwap(no, no - 3)
                     Case Else
                         Beep()
                 End Select
@@ -602,8 +601,8 @@ Tsugi:
                 Select Case SGNo(0)
                     Case SGNo(no - 1)
                         GNSwap(no, no - 1)
-                    Case SGNo(no - MaxSize)
-                        GNSwap(no, no - MaxSize)
+                    Case SGNo(no - 3)
+                        GNSwap(no, no - 3)
                     Case Else
                         Beep()
                 End Select
@@ -613,10 +612,10 @@ Tsugi:
                         GNSwap(no, no - 1)
                     Case SGNo(no + 1)
                         GNSwap(no, no + 1)
-                    Case SGNo(no - MaxSize)
-                        GNSwap(no, no - MaxSize)
-                    Case SGNo(no + MaxSize)
-                        GNSwap(no, no + MaxSize)
+                    Case SGNo(no - 3)
+                        GNSwap(no, no - 3)
+                    Case SGNo(no + 3)
+                        GNSwap(no, no + 3)
                     Case Else
                         Beep()
                 End Select
