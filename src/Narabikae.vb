@@ -625,7 +625,7 @@ Tsugi:
     End Sub
 
     Private Sub PictureBox_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox1.Click, PictureBox10.Click, PictureBox11.Click, PictureBox12.Click, PictureBox13.Click, PictureBox14.Click, PictureBox15.Click, PictureBox16.Click, PictureBox17.Click, PictureBox18.Click, PictureBox19.Click, PictureBox2.Click, PictureBox20.Click, PictureBox21.Click, PictureBox22.Click, PictureBox23.Click, PictureBox24.Click, PictureBox25.Click, PictureBox3.Click, PictureBox4.Click, PictureBox5.Click, PictureBox6.Click, PictureBox7.Click, PictureBox8.Click, PictureBox9.Click
-        Dim WToTag As Integer
+        Dim no As Integer
 
         ' Moves are blocked while the hint picture or the given-up picture is shown, and once the
         ' board is solved.
@@ -639,14 +639,14 @@ Tsugi:
             Exit Sub
         End If
 
-        WToTag = CInt(CType(sender, System.Windows.Forms.PictureBox).Text)
+        no = CInt(CType(sender, System.Windows.Forms.PictureBox).Text)
         Select Case Masu
             Case 9
-                Idou3x3(WToTag)
+                Idou3x3(no)
             Case 16
-                Idou4x4(WToTag)
+                Idou4x4(no)
             Case 25
-                Idou5x5(WToTag)
+                Idou5x5(no)
         End Select
         KanseiChk()
         Return
