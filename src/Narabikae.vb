@@ -32,7 +32,7 @@ Public Class Narabikae
 	Dim KuImg As Image
 	Dim BaImg As Image
     Private NaraCreDir As String
-    Private Disply As Integer
+    Private DisplayWidth As Integer
     Private Masu As Integer
 
 	Public Shared Sub Main()
@@ -775,18 +775,18 @@ SochiCtnue:
 
     'フォームのサイズ変更
     Public Sub TateYoko(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
-        ' Only width changes re-run the layout, so height-only resizes are ignored. Disply starts
-        ' at 0, so the first resize always lays out.
-        If Disply = CType(sender, Narabikae).Width Then
+        ' Only width changes re-run the layout, so height-only resizes are ignored. DisplayWidth
+        ' starts at 0, so the first resize always lays out.
+        If DisplayWidth = CType(sender, Narabikae).Width Then
             Exit Sub
         End If
 
-        Disply = CType(sender, Narabikae).Width
+        DisplayWidth = CType(sender, Narabikae).Width
 
         ' A form taller than it is wide gets the portrait layout. Tiles sit on a 32-pixel pitch
         ' two pixels inside Panel1, whose 164 px is 5 x 32 plus 4; for example, PictureBox7 (row
         ' 2, column 2) is at (10 + 32, 104 + 32) = (42, 136).
-        If Disply < CType(sender, Narabikae).Height Then
+        If DisplayWidth < CType(sender, Narabikae).Height Then
             '縦版
             Me.ClientSize = New Drawing.Size(240, 272)
             TextBox2.Location = New Drawing.Point(2, 2)
