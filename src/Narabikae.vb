@@ -279,13 +279,13 @@ Public Class Narabikae
             SGNo(i) = Int(Masu * Rnd()) + 1
             For j = 1 To i - 1
                 If SGNo(i) = SGNo(j) Then
-                    GoTo Hikizoe
+                    GoTo Hikinaoshi
                 End If
             Next
             GoTo Tsugi
 
 ' Decrementing i makes the following Next redo the same slot with a fresh draw.
-Hikizoe:
+Hikinaoshi:
             i = i - 1
 Tsugi:
         Next
@@ -671,7 +671,7 @@ Tsugi:
         ' its tile number is its home slot. This check runs after every handled click, whether it
         ' moved a tile or beeped.
         For i = 1 To Masu
-            If SGNo(i) <> i Then GoTo SochiCtnue
+            If SGNo(i) <> i Then GoTo Mikansei
         Next
 
         ' The timer stops here, so the appended text stays until the next start, and SGHintFg
@@ -689,7 +689,7 @@ Tsugi:
         RadioButton4x4.Enabled = True
         RadioButton5x5.Enabled = True
 
-SochiCtnue:
+Mikansei:
     End Sub
 
     Private Sub ButtonHinto_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonHinto.Click
